@@ -118,6 +118,15 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub RomajiConvertsKanaAndContractedSoundsAndRestorePutsTheTextBack()
+        form.RichTextBox1.Text = "きゃ きゅ かな ギュ カタカナ"
+        form.英語ToolStripMenuItem.PerformClick()
+        Assert.Equal("kya kyu kana gyu katakana", form.RichTextBox1.Text)
+        form.戻すToolStripMenuItem.PerformClick()
+        Assert.Equal("きゃ きゅ かな ギュ カタカナ", form.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
     Public Sub FontAndColourComeFromTheirDialogs()
         form.FontDialog1.Font = New Drawing.Font(form.RichTextBox1.Font.FontFamily, 20)
         ClickAnswering(form.フォントFToolStripMenuItem)
