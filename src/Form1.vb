@@ -449,7 +449,7 @@ Public Class Form1
         End If
         ' Before any operator the digit extends num1, and after one it extends num2. Typing "1"
         ' then "2" gives num1 = 1*10+2 = 12.
-        If e.KeyChar = "0" Then
+        If e.KeyChar = "0" And nflg = False Then
             If pflg = tflg = False And pflg Then
                 num2 = num2 * 10 + 0
             ElseIf tflg = False And mflg Then
@@ -726,21 +726,21 @@ Public Class Form1
                 ans = ans + num2
                 num2 = 0
 
-            ElseIf mflg And tflg = False Then
+            ElseIf mflg Then
                 ans = ans - num2
                 num2 = 0
                 mflg = False
                 pflg = True
                 tflg = True
                 nflg = False
-            ElseIf kflg And tflg = False Then
+            ElseIf kflg Then
                 ans = ans * num2
                 num2 = 0
                 kflg = False
                 pflg = True
                 tflg = True
                 nflg = False
-            ElseIf wflg And tflg = False Then
+            ElseIf wflg Then
                 ' A num2 of 0 gives Infinity or NaN here, not an exception.
                 ans = ans / num2
                 num2 = 0
@@ -762,7 +762,7 @@ Public Class Form1
                 nflg = False
                 ans = num1
                 num2 = 0
-            ElseIf pflg And tflg = False Then
+            ElseIf pflg Then
                 ans = ans + num2
                 num2 = 0
                 pflg = False
@@ -775,14 +775,14 @@ Public Class Form1
                 ans = ans - num2
                 num2 = 0
 
-            ElseIf kflg And tflg = False Then
+            ElseIf kflg Then
                 ans = ans * num2
                 num2 = 0
                 kflg = False
                 mflg = True
                 tflg = True
                 nflg = False
-            ElseIf wflg And tflg = False Then
+            ElseIf wflg Then
                 ans = ans / num2
                 num2 = 0
                 wflg = False
@@ -801,14 +801,14 @@ Public Class Form1
                 kflg = True
                 nflg = False
                 ans = num1
-            ElseIf pflg And tflg = False Then
+            ElseIf pflg Then
                 ans = ans + num2
                 num2 = 0
                 pflg = False
                 kflg = True
                 tflg = True
                 nflg = False
-            ElseIf mflg And tflg = False Then
+            ElseIf mflg Then
                 ans = ans - num2
                 num2 = 0
                 mflg = False
@@ -821,7 +821,7 @@ Public Class Form1
                 ans = ans * num2
                 num2 = 0
 
-            ElseIf wflg And tflg = False Then
+            ElseIf wflg Then
                 ans = ans / num2
                 num2 = 0
                 wflg = False
@@ -841,21 +841,21 @@ Public Class Form1
                 nflg = False
                 ans = num1
                 num2 = 0
-            ElseIf pflg And tflg = False Then
+            ElseIf pflg Then
                 ans = ans + num2
                 num2 = 0
                 pflg = False
                 wflg = True
                 tflg = True
                 nflg = False
-            ElseIf mflg And tflg = False Then
+            ElseIf mflg Then
                 ans = ans - num2
                 num2 = 0
                 mflg = False
                 wflg = True
                 tflg = True
                 nflg = False
-            ElseIf kflg And tflg = False Then
+            ElseIf kflg Then
                 ans = ans * num2
                 num2 = 0
                 kflg = False
@@ -891,6 +891,7 @@ Public Class Form1
         If equalFlg = False Then
             Return
         End If
+        equalFlg = False
         If pflg Then
             tflg = False
             ans = ans + num2
@@ -958,8 +959,6 @@ Public Class Form1
             tflg = False
             nflg = False
         End If
-
-        equalFlg = False
     End Sub
 
     ''' <summary>

@@ -40,6 +40,15 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ''' <summary>Types each character into the text box as a keystroke: its window procedure gets
+    ''' WM_CHAR, which raises KeyPress and then inserts the character, raising TextChanged.</summary>
+    Private Sub TypeKeys(keys As String)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each key In keys
+            wndProc.Invoke(form.RichTextBox1, {Message.Create(form.RichTextBox1.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+        Next
+    End Sub
+
     Private Function OpenFile(text As String) As String
         Dim file = Path.Combine(folder, "a.txt")
         IO.File.WriteAllText(file, text)
@@ -134,6 +143,25 @@ Public Class Form1Tests
         form.ColorDialog1.Color = Drawing.Color.Red
         ClickAnswering(form.カラーCToolStripMenuItem)
         Assert.Equal(Drawing.Color.Red.ToArgb(), form.RichTextBox1.ForeColor.ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub TypingAnExpressionThenEqualsWritesTheResultOnce()
+        TypeKeys("12+3=")
+        Assert.Equal("12+3=15", form.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorFoldsLeftToRightAndWritesNothingWhileOff()
+        For Each expression In {("1+2+3-1=", "5"), ("1+2*3-4=", "5"), ("2+3*4=", "20"), ("2.0*3=", "6"), ("9=", "9")}
+            form.RichTextBox1.Text = ""
+            TypeKeys(expression.Item1)
+            Assert.Equal(expression.Item1 & expression.Item2, form.RichTextBox1.Text)
+        Next
+        form.計算AToolStripMenuItem.PerformClick()
+        form.RichTextBox1.Text = ""
+        TypeKeys("1+2=")
+        Assert.Equal("1+2=", form.RichTextBox1.Text)
     End Sub
 
     <Fact>
