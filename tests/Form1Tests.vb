@@ -5,7 +5,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Drives a shown Form1 through its menu items and its text box, as a user does. Dialogs and
-''' message boxes are answered with their default button.
+''' message boxes are answered OK.
 ''' </summary>
 Public Class Form1Tests
     Implements IDisposable
