@@ -43,6 +43,9 @@ Public Class Form1
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             myFile = OpenFileDialog1.FileName
+        Else
+            ' Cancel keeps the current text and path.
+            Return
         End If
         ' An empty path means no file has been chosen since the last newFile.
         If myFile <> "" Then
@@ -77,9 +80,11 @@ Public Class Form1
         SaveFileDialog1.Filter = "*.*|*.*"
 
 
-        ' Only OK takes a new path.
+        ' Only OK takes a new path, and Cancel writes nothing.
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             myFile = SaveFileDialog1.FileName
+        Else
+            Return
         End If
         If myFile <> "" Then
             Call myFileSave()
@@ -120,8 +125,6 @@ Public Class Form1
         If myFile <> "" Then
             Call myFileSave()
         Else
-
-            Call myFileSave()
 
             MsgBox("[名前を付けて保存]ボタンを使ってください。")
         End If

@@ -22,14 +22,14 @@ Public Class Form1Tests
         Directory.Delete(folder, True)
     End Sub
 
-    ''' <summary>Clicks the item and answers OK, through the default button where there is one, to each
-    ''' modal form that it opens.</summary>
-    Private Sub ClickAnswering(item As ToolStripMenuItem)
+    ''' <summary>Clicks the item and answers OK, through the default button where there is one, or
+    ''' else the given answer, to each modal form that it opens.</summary>
+    Private Sub ClickAnswering(item As ToolStripMenuItem, Optional answer As DialogResult = DialogResult.OK)
         Using timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub()
                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
-                                           If dialog.AcceptButton Is Nothing Then
-                                               dialog.DialogResult = DialogResult.OK
+                                           If dialog.AcceptButton Is Nothing Or answer <> DialogResult.OK Then
+                                               dialog.DialogResult = answer
                                            Else
                                                dialog.AcceptButton.PerformClick()
                                            End If
@@ -79,6 +79,9 @@ Public Class Form1Tests
         Dim file = OpenFile("hello")
         Assert.Equal("hello", form.RichTextBox1.Text)
         Assert.Equal(file, form.Text)
+        form.RichTextBox1.Text = "edited"
+        ClickAnswering(form.開くToolStripMenuItem, DialogResult.Cancel)
+        Assert.Equal("edited", form.RichTextBox1.Text)
     End Sub
 
     <Fact>
@@ -89,6 +92,9 @@ Public Class Form1Tests
         ClickAnswering(form.保存ToolStripMenuItem)
         Assert.Equal("saved", IO.File.ReadAllText(file))
         Assert.Equal(file, form.Text)
+        form.RichTextBox1.Text = "edited"
+        ClickAnswering(form.保存ToolStripMenuItem, DialogResult.Cancel)
+        Assert.Equal("saved", IO.File.ReadAllText(file))
     End Sub
 
     <Fact>
