@@ -417,7 +417,7 @@ Public Class Form1
     ''' <summary>
     ''' Nothing is pasted unless the clipboard holds text. Paste does not raise KeyPress, so pasted
     ''' digits are not seen by the calculator. 戻す is turned off because restoring the snapshot would
-    ''' drop the pasted text.
+    ''' drop the pasted text, and the conversions are turned back on.
     ''' </summary>
     Private Sub 貼り付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼り付けToolStripMenuItem.Click
         Dim data As IDataObject
@@ -427,16 +427,24 @@ Public Class Form1
             If (data.GetDataPresent(DataFormats.Text)) Then
                 Me.RichTextBox1.Paste()
                 戻すToolStripMenuItem.Enabled = False
+                英語ToolStripMenuItem.Enabled = True
+                進数ToolStripMenuItem1.Enabled = True
+                進数ToolStripMenuItem2.Enabled = True
+                進数ToolStripMenuItem.Enabled = True
             End If
         End If
     End Sub
 
     Private Sub 切り取りToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 切り取りToolStripMenuItem.Click
         ' With no selection there is nothing to cut. After a cut, 戻す is turned off because
-        ' restoring the snapshot would discard the edit.
+        ' restoring the snapshot would discard the edit, and the conversions are turned back on.
         If Me.RichTextBox1.SelectionLength > 0 Then
             Me.RichTextBox1.Cut()
             戻すToolStripMenuItem.Enabled = False
+            英語ToolStripMenuItem.Enabled = True
+            進数ToolStripMenuItem1.Enabled = True
+            進数ToolStripMenuItem2.Enabled = True
+            進数ToolStripMenuItem.Enabled = True
 
         End If
     End Sub
@@ -1010,7 +1018,6 @@ Public Class Form1
     Private Sub コピーToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles コピーToolStripMenuItem.Click
         If Me.RichTextBox1.SelectionLength > 0 Then
             Me.RichTextBox1.Copy()
-            戻すToolStripMenuItem.Enabled = False
         End If
 
     End Sub

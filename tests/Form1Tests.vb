@@ -130,6 +130,15 @@ Public Class Form1Tests
             form.戻すToolStripMenuItem.PerformClick()
             Assert.Equal("AB", form.RichTextBox1.Text)
         Next
+        form.進数ToolStripMenuItem2.PerformClick()
+        form.RichTextBox1.SelectAll()
+        form.コピーToolStripMenuItem.PerformClick()
+        form.戻すToolStripMenuItem.PerformClick()
+        Assert.Equal("AB", form.RichTextBox1.Text)
+        form.進数ToolStripMenuItem2.PerformClick()
+        form.RichTextBox1.SelectAll()
+        form.切り取りToolStripMenuItem.PerformClick()
+        Assert.True(form.進数ToolStripMenuItem2.Enabled)
     End Sub
 
     <Fact>
