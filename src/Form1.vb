@@ -29,6 +29,10 @@ Public Class Form1
     ''' </summary>
     Dim sflg As Boolean = True
     Dim nflg As Boolean = False
+    ''' <summary>
+    ''' Place value of the next digit after ".": 0.1, then 0.01 and so on.
+    ''' </summary>
+    Dim dec As Single = 0.1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call newFile()
 
@@ -501,9 +505,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 1
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.1
+                num1 = num1 + 1 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.1
+                num2 = num2 + 1 * dec
             Else
                 num1 = num1 * 10 + 1
             End If
@@ -527,9 +531,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 2
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.2
+                num1 = num1 + 2 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.2
+                num2 = num2 + 2 * dec
 
             Else
                 num1 = num1 * 10 + 2
@@ -554,9 +558,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 3
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.3
+                num1 = num1 + 3 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.3
+                num2 = num2 + 3 * dec
             Else
                 num1 = num1 * 10 + 3
             End If
@@ -580,9 +584,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 4
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.4
+                num1 = num1 + 4 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.4
+                num2 = num2 + 4 * dec
             Else
                 num1 = num1 * 10 + 4
             End If
@@ -606,9 +610,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 5
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.5
+                num1 = num1 + 5 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.5
+                num2 = num2 + 5 * dec
             Else
                 num1 = num1 * 10 + 5
             End If
@@ -632,9 +636,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 6
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.6
+                num1 = num1 + 6 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.6
+                num2 = num2 + 6 * dec
             Else
                 num1 = num1 * 10 + 6
             End If
@@ -658,9 +662,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 7
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.7
+                num1 = num1 + 7 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.7
+                num2 = num2 + 7 * dec
             Else
                 num1 = num1 * 10 + 7
             End If
@@ -684,9 +688,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 8
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.8
+                num1 = num1 + 8 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.8
+                num2 = num2 + 8 * dec
             Else
                 num1 = num1 * 10 + 8
             End If
@@ -710,9 +714,9 @@ Public Class Form1
             ElseIf tflg = True And wflg And nflg = False Then
                 num2 = num2 * 10 + 9
             ElseIf nflg And pflg = False And mflg = False And kflg = False And wflg = False Then
-                num1 = num1 + 0.9
+                num1 = num1 + 9 * dec
             ElseIf nflg And pflg Or mflg Or kflg Or wflg Then
-                num2 = num2 + 0.9
+                num2 = num2 + 9 * dec
             Else
                 num1 = num1 * 10 + 9
             End If
@@ -721,6 +725,9 @@ Public Class Form1
 
         If e.KeyChar = "." Then
             nflg = True
+            dec = 0.1
+        ElseIf nflg And e.KeyChar Like "[0-9]" Then
+            dec = dec / 10
         End If
 
         ' The first operator copies num1 into ans. Each later operator folds num2 into ans with

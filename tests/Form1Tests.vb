@@ -168,7 +168,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub CalculatorFoldsLeftToRightAndWritesNothingWhileOff()
-        For Each expression In {("1+2+3-1=", "5"), ("1+2*3-4=", "5"), ("2+3*4=", "20"), ("2.0*3=", "6"), ("9=", "9")}
+        For Each expression In {("1+2+3-1=", "5"), ("1+2*3-4=", "5"), ("2+3*4=", "20"), ("2.05*2=", "4.1"), ("9=", "9")}
             form.RichTextBox1.Text = ""
             TypeKeys(expression.Item1)
             Assert.Equal(expression.Item1 & expression.Item2, form.RichTextBox1.Text)
