@@ -465,7 +465,7 @@ Public Class Form1
         ' Before any operator the digit extends num1, and after one it extends num2. Typing "1"
         ' then "2" gives num1 = 1*10+2 = 12.
         If e.KeyChar = "0" And nflg = False Then
-            If pflg = tflg = False And pflg Then
+            If tflg = False And pflg Then
                 num2 = num2 * 10 + 0
             ElseIf tflg = False And mflg Then
                 num2 = num2 * 10 + 0
@@ -488,7 +488,7 @@ Public Class Form1
 
 
         If e.KeyChar = "1" Then
-            If pflg = tflg = False And pflg And nflg = False Then
+            If tflg = False And pflg And nflg = False Then
                 num2 = num2 * 10 + 1
             ElseIf tflg = False And mflg And nflg = False Then
                 num2 = num2 * 10 + 1
