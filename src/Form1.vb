@@ -142,13 +142,13 @@ Public Class Form1
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
         b = Len(RichTextBox2.Text)
-        Dim a As Single
+        Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
             ' Mid is 1-based, hence the +1. Asc gives the code in the system ANSI code page, not
             ' the Unicode value that AscW would give. For "A", c = 65, which is written as
             ' "1000001".
-            c = Asc(Mid(RichTextBox2.Text, CInt(a) + 1, 1))
+            c = Asc(Mid(RichTextBox2.Text, a + 1, 1))
             ' Codes are joined with no separator, so the result cannot be split back into
             ' characters. 戻す restores from RichTextBox2 instead of parsing this.
             RichTextBox1.Text = RichTextBox1.Text & Convert.ToString(c, 2)
@@ -181,10 +181,10 @@ Public Class Form1
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
         b = Len(RichTextBox2.Text)
-        Dim a As Single
+        Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
-            c = Asc(Mid(RichTextBox2.Text, CInt(a) + 1, 1))
+            c = Asc(Mid(RichTextBox2.Text, a + 1, 1))
             RichTextBox1.Text = RichTextBox1.Text & Convert.ToString(c, 8)
         Next
         英語ToolStripMenuItem.Enabled = False
@@ -202,10 +202,10 @@ Public Class Form1
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
         b = Len(RichTextBox2.Text)
-        Dim a As Single
+        Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
-            c = Asc(Mid(RichTextBox2.Text, CInt(a) + 1, 1))
+            c = Asc(Mid(RichTextBox2.Text, a + 1, 1))
             RichTextBox1.Text = RichTextBox1.Text & Hex(c)
         Next
         英語ToolStripMenuItem.Enabled = False
