@@ -6,7 +6,6 @@ Public Class Form1
     Dim myFile As String = ""
     Dim result As Integer
     Dim sum As Integer
-    Dim b As Integer
     ''' <summary>
     ''' Single keeps about seven significant digits, so long operands and results are rounded. For
     ''' example, 123456789 is stored as 123456792.
@@ -141,7 +140,6 @@ Public Class Form1
         ' The original text is kept in the hidden RichTextBox2 so 戻す can put it back.
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
-        b = Len(RichTextBox2.Text)
         Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
@@ -180,7 +178,6 @@ Public Class Form1
     Private Sub 進数ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 進数ToolStripMenuItem1.Click
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
-        b = Len(RichTextBox2.Text)
         Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
@@ -201,7 +198,6 @@ Public Class Form1
     Private Sub 進数ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 進数ToolStripMenuItem2.Click
         RichTextBox2.Text = RichTextBox1.Text
         RichTextBox1.Text = ""
-        b = Len(RichTextBox2.Text)
         Dim a As Integer
         For a = 0 To Len(RichTextBox2.Text) - 1
             Dim c As Integer
